@@ -48,7 +48,7 @@ L0:
         ' A one-digit year gets a leading zero. Only the last two digits are kept, after a "20"
         ' prefix.
         lblEEDOM.Text = "Date of Manufacture:  " & _
-           "20" & Right("0" & RadioData.ReadOnlys.EEDOMYR, 2) & _
+           "20" & Strings.Right("0" & RadioData.ReadOnlys.EEDOMYR, 2) & _
                         " week " & RadioData.ReadOnlys.EEDOMWK
 
         lblAlignFreq.Text = "Alignment Frequency:  " & freqToStr( _
@@ -61,10 +61,10 @@ L0:
             ' The first two FCC_ID characters and the next six are joined here with no hyphen. The
             ' FCC form below separates them with one.
             lblFCCID.Text = "IC ID:  1084A-RIT" & _
-               Left(RadioData.ReadOnlys.FCC_ID, 2) & Mid(RadioData.ReadOnlys.FCC_ID, 3, 6)
+               Strings.Left(RadioData.ReadOnlys.FCC_ID, 2) & Mid(RadioData.ReadOnlys.FCC_ID, 3, 6)
         Else
             lblFCCID.Text = "FCC ID:  AIERIT" & _
-               Left(RadioData.ReadOnlys.FCC_ID, 2) & "-" & Mid(RadioData.ReadOnlys.FCC_ID, 3, 6)
+               Strings.Left(RadioData.ReadOnlys.FCC_ID, 2) & "-" & Mid(RadioData.ReadOnlys.FCC_ID, 3, 6)
         End If
 
         rtbFinger.Text = RadioData.Hidden.FINGER
@@ -160,7 +160,7 @@ L0:
                 frmMain.tsmQ_Series.PerformClick()
 
             End If
-        ElseIf e.Alt = True And e.KeyValue = 115 Then
+        ElseIf e.Alt = True And e.KeyCode = 115 Then
             Me.Close()
         End If
 
