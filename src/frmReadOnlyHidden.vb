@@ -147,9 +147,8 @@ L0:
 
     Private Sub frmReadOnlyHidden_KeyDown(ByVal Sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
 
-        ' KeyPreview lets the form see these keys first: 112 is F1 for help, and 115 with Alt is
-        ' Alt+F4.
-        If e.KeyValue = 112 Then
+        ' KeyPreview lets the form see these keys first: F1 for help, and Alt+F4.
+        If e.KeyValue = Keys.F1 Then
             If MURS Then
                 frmMain.tsmQ_Series.PerformClick()
             ElseIf NXDN_model Then
@@ -160,7 +159,7 @@ L0:
                 frmMain.tsmQ_Series.PerformClick()
 
             End If
-        ElseIf e.Alt = True And e.KeyCode = 115 Then
+        ElseIf e.Alt = True And e.KeyCode = Keys.F4 Then
             Me.Close()
         End If
 
