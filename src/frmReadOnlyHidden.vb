@@ -70,11 +70,10 @@ L0:
         rtbFinger.Text = RadioData.Hidden.FINGER
 
         Try
-            Dim basedate As Date = FrmtBasedate
             ' EEDLFW is a day count from FrmtBasedate. CLng drops any time of day from the base,
             ' so a count of 10 shows the base day plus 10 days. Any failure here shows "Not
             ' Available" instead of a date.
-            lblDLFW.Text = Date.FromOADate(RadioData.Hidden.EEDLFW + CLng(basedate.ToOADate))
+            lblDLFW.Text = Date.FromOADate(RadioData.Hidden.EEDLFW + CLng(FrmtBasedate.ToOADate))
         Catch ex As Exception
             lblDLFW.Text = "Date Last Re-Programmed: Not Available"
         End Try
